@@ -19,6 +19,13 @@ Module basCHGHEX
     ''' </summary>
     Public JEF_DBCS_TABLE() As String
     Public blnError As Boolean
+    ''' <summary>
+    ''' Code pages 932 and 50220 come from System.Text.Encoding.CodePages, so they are the same on
+    ''' every runtime. Mono's own code page 932 throws on a surrogate pair at the end of the text.
+    ''' </summary>
+    Sub New()
+        System.Text.Encoding.RegisterProvider(System.Text.CodePagesEncodingProvider.Instance)
+    End Sub
     ' 文字列をShift JISに変換する関数
     Public Function stringToShiftjis(ByVal strString As String) As String
         Dim bytBytesShiftjis() As Byte
@@ -104,11 +111,11 @@ Module basCHGHEX
             intJis = EBCDIC_DBCS_TABLE.IndexOf(Mid(strString, intLoop1, 1)) + 1
             ' intJis is the 1-based position in the double-byte table, and 0 means not found.
             If intJis > 0 And intJis <= 11971 Then
-                ' Each row of the double-byte table holds 190 cells, starting at lead 41 and trail
-                ' 40. For example, position 192 gives 192 \ 190 + 65 = 66 (42) and 192 mod 190 - 1
-                ' + 64 = 65 (41), which is code 4241.
-                intEbcdic1 = intJis \ 190 + 65
-                intEbcdic2 = intJis Mod 190 - 1 + 64
+                ' Each row of the double-byte table holds 190 cells (trails 41 to FE), and lead 41
+                ' starts at position 2. For example, position 192 gives (192 - 2) \ 190 + 65 = 66
+                ' (42) and (192 - 2) mod 190 + 65 = 65 (41), which is code 4241.
+                intEbcdic1 = (intJis - 2) \ 190 + 65
+                intEbcdic2 = (intJis - 2) Mod 190 + 65
                 strTempEbcdic = Hex(intEbcdic1) & Hex(intEbcdic2)
                 ' Position 1 computes to 4140 and is written as 4040, which ebcdicToString reads
                 ' back as a full-width space.
@@ -639,7 +646,8 @@ Module basCHGHEX
             End If
             If strTempUTF8UnicodeHex <> String.Empty Then
                 If strTempUTF8UnicodeHex <> "?" Then
-                    utf8ToString = utf8ToString & ChrW(System.Convert.ToInt32(strTempUTF8UnicodeHex, 16))
+                    ' A code point above FFFF (five or more digits) becomes a surrogate pair.
+                    utf8ToString = utf8ToString & If(Len(strTempUTF8UnicodeHex) > 4, unicodeHexToString(strTempUTF8UnicodeHex), ChrW(System.Convert.ToInt32(strTempUTF8UnicodeHex, 16)))
                 Else
                     blnError = True
                 End If
@@ -682,9 +690,9 @@ Module basCHGHEX
         If Len(strTempUtf8Unicode) = 8 Then
             strTemp1 = strTempUtf8Unicode
         ElseIf Len(strTempUtf8Unicode) = 16 Then
-            ' Two bytes keep only the last two bits of the lead and six bits of the trail. For C3
-            ' A9 that is 11 and 101001, giving E9.
-            strTemp1 = Mid(strTempUtf8Unicode, 7, 2) & Mid(strTempUtf8Unicode, 11, 6)
+            ' Two bytes keep the last five bits of the lead and six bits of the trail. For C3 A9
+            ' that is 00011 and 101001, giving 0E9.
+            strTemp1 = Mid(strTempUtf8Unicode, 4, 5) & Mid(strTempUtf8Unicode, 11, 6)
         Else
             ' Three or more bytes keep the low four bits of the lead and six bits of each
             ' continuation byte. E3 81 82 gives 0011 000001 000010, which is 3042.
@@ -694,7 +702,9 @@ Module basCHGHEX
             Next intLoop1
         End If
 
-        ' The bits are turned back into hex four at a time.
+        ' The bits are turned back into hex four at a time, after zeros on the left make whole
+        ' groups of four.
+        strTemp1 = New String("0"c, (4 - Len(strTemp1) Mod 4) Mod 4) & strTemp1
         For intLoop1 = 1 To Len(strTemp1) - 3 Step 4
             strTempUtf8 = Mid(strTemp1, intLoop1, 4)
             Select Case strTempUtf8

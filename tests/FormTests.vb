@@ -21,13 +21,12 @@ Public Class FormTests
         End Get
     End Property
 
-    Private Function ShowForm(Optional ByVal strIni As String = "") As frmCHGHEX
+    Private Sub ShowForm(Optional ByVal strIni As String = "")
         If strIni <> String.Empty Then File.WriteAllText(IniPath, strIni)
         frm = New frmCHGHEX
         frm.Show()
         Application.DoEvents()
-        Return frm
-    End Function
+    End Sub
 
     Private Sub CloseForm()
         frm.Close()
@@ -45,6 +44,16 @@ Public Class FormTests
         rbt.PerformClick()
         txt.Text = strInput
         frm.cmdEnter.PerformClick()
+    End Sub
+
+    ''' <summary>A click on a check box as the user makes it: the box toggles, then Click is raised.</summary>
+    Private Shared Sub ClickBox(ByVal chk As CheckBox)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(chk, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>A key pressed on the form (KeyPreview sends it to the form's KeyDown first).</summary>
+    Private Sub Press(ByVal keyData As Keys)
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {New KeyEventArgs(keyData)})
     End Sub
 
     <Fact>
@@ -85,5 +94,213 @@ Public Class FormTests
         Assert.Equal("4E9C3042A", frm.txtUnicodeData.Text)
         Assert.Equal("3", frm.sbrLength.Text)
         Assert.Equal(String.Empty, frm.sbrStatus.Text)
+    End Sub
+
+    <Fact>
+    Public Sub TextInputRules()
+        ShowForm()
+        frm.txtEscape.Text = "\u"
+        ClickBox(frm.chkChangeASCII)
+        Convert(frm.rbtString, frm.txtString, "Aあ")
+        Assert.Equal("\u41\u3042", frm.txtUnicodeData.Text)
+        ClickBox(frm.chkChangeASCII)
+        frm.cmdEnter.PerformClick()
+        Assert.Equal("A\u3042", frm.txtUnicodeData.Text)
+
+        ' 丂 is not in Shift JIS.
+        Convert(frm.rbtString, frm.txtString, "丂A")
+        Assert.Equal("41", frm.txtShiftJisData.Text)
+        Assert.Equal("変換できない文字が入力されました。", frm.sbrStatus.Text)
+    End Sub
+
+    <Fact>
+    Public Sub ShiftJisInput()
+        ShowForm()
+        Convert(frm.rbtShiftJis, frm.txtShiftJisData, "88 9f 82a0 41")
+        Assert.Equal("亜あA", frm.txtString.Text)
+        Assert.Equal("3021242241", frm.txtJisData.Text)
+        Assert.Equal("E4BA9CE3818241", frm.txtUtf8Data.Text)
+        Assert.Equal(String.Empty, frm.sbrStatus.Text)
+
+        Convert(frm.rbtShiftJis, frm.txtShiftJisData, "889F8")
+        Assert.Equal(String.Empty, frm.txtString.Text)
+        Assert.Equal("変換できないコードが入力されました。", frm.sbrStatus.Text)
+    End Sub
+
+    <Fact>
+    Public Sub JisInput()
+        ShowForm()
+        Convert(frm.rbtJis, frm.txtJisData, "3021 2422")
+        Assert.Equal("亜あ", frm.txtString.Text)
+        Assert.Equal("889F82A0", frm.txtShiftJisData.Text)
+        Assert.StartsWith("[JIS] ", frm.sbrStatus.Text)
+    End Sub
+
+    <Fact>
+    Public Sub EbcdicInput()
+        ShowForm()
+        Convert(frm.rbtEbcdic, frm.txtEbcdicData, "4867 4040 45FE C1 40")
+        Assert.Equal("亜　多A ", frm.txtString.Text)
+        Assert.Equal("B0A1A1A1C2BFC140", frm.txtJefData.Text)
+        Assert.StartsWith("[EBCDIC] ", frm.sbrStatus.Text)
+
+        ' The text gives the same codes back, also for the last cell of a row (45FE).
+        Convert(frm.rbtString, frm.txtString, frm.txtString.Text)
+        Assert.Equal("4867404045FEC140", frm.txtEbcdicData.Text)
+
+        Convert(frm.rbtEbcdic, frm.txtEbcdicData, "C1FF")
+        Assert.Equal("A", frm.txtString.Text)
+        Assert.Equal("変換できないコードが入力されました。", frm.sbrStatus.Text)
+    End Sub
+
+    <Fact>
+    Public Sub JefInput()
+        ShowForm()
+        Convert(frm.rbtJef, frm.txtJefData, "B0A1C1")
+        Assert.Equal("亜A", frm.txtString.Text)
+        Assert.Equal("4867C1", frm.txtEbcdicData.Text)
+        Assert.StartsWith("[JEF] ", frm.sbrStatus.Text)
+    End Sub
+
+    <Fact>
+    Public Sub Utf8Input()
+        ShowForm()
+        Convert(frm.rbtUtf8, frm.txtUtf8Data, "e38182F09F9880")
+        Assert.Equal("あ" & ChrW(&HD83D) & ChrW(&HDE00), frm.txtString.Text)
+        Assert.Equal("82A0", frm.txtShiftJisData.Text)
+        Assert.Equal("サロゲートペアを含む", frm.sbrSurrogate.Text)
+
+        Convert(frm.rbtUtf8, frm.txtUtf8Data, "8041")
+        Assert.Equal("A", frm.txtString.Text)
+        Assert.Equal("変換できないコードが入力されました。", frm.sbrStatus.Text)
+    End Sub
+
+    <Fact>
+    Public Sub UnicodeInput()
+        ShowForm()
+        frm.txtEscape.Text = "\u"
+        Convert(frm.rbtUnicode, frm.txtUnicodeData, "\u3042\u4E9C")
+        Assert.Equal("あ亜", frm.txtString.Text)
+        Assert.Equal("82A0889F", frm.txtShiftJisData.Text)
+
+        frm.txtEscape.Text = String.Empty
+        Convert(frm.rbtUnicode, frm.txtUnicodeData, "1F600")
+        Assert.Equal(ChrW(&HD83D) & ChrW(&HDE00), frm.txtString.Text)
+        Assert.Equal("F09F9880", frm.txtUtf8Data.Text)
+        Assert.Equal("サロゲートペアを含む", frm.sbrSurrogate.Text)
+
+        Convert(frm.rbtUnicode, frm.txtUnicodeData, "30G")
+        Assert.Equal(String.Empty, frm.txtString.Text)
+        Assert.Equal("▲エスケープしない場合、Unicodeは4～6桁の16進数(0000-1FFFFF)を指定してください", frm.sbrStatus.Text)
+    End Sub
+
+    <Fact>
+    Public Sub ChoosingTheInputCode()
+        Dim VERY_LIGHT_YELLOW As Drawing.Color = Drawing.Color.FromArgb(255, 255, 192)
+        ShowForm()
+        frm.rbtEbcdic.PerformClick()
+        Assert.Equal(Drawing.Color.White, frm.txtEbcdicData.BackColor)
+        Assert.Equal(Drawing.Color.White, frm.txtEbcdicVert.BackColor)
+        Assert.True(frm.txtEbcdicData.TabStop)
+        Assert.Equal(VERY_LIGHT_YELLOW, frm.txtString.BackColor)
+        Assert.False(frm.txtString.TabStop)
+        Assert.Equal(VERY_LIGHT_YELLOW, frm.txtEscape.BackColor)
+        Assert.True(frm.cmdVertPaste.Enabled)
+
+        frm.rbtUtf8.PerformClick()
+        Assert.Equal(Drawing.Color.White, frm.txtUtf8Data.BackColor)
+        Assert.Equal(VERY_LIGHT_YELLOW, frm.txtEbcdicData.BackColor)
+        Assert.False(frm.cmdVertPaste.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub VerticalPaste()
+        ShowForm()
+        frm.rbtShiftJis.PerformClick()
+        Clipboard.SetText("898A 4" & vbCrLf & "8F20 1" & vbCrLf)
+        frm.cmdVertPaste.PerformClick()
+        Assert.Equal("889F82A041", frm.txtShiftJisData.Text)
+        Assert.Equal("亜あA", frm.txtString.Text)
+
+        Clipboard.SetText("889F")
+        frm.cmdVertPaste.PerformClick()
+        Assert.Equal("▲貼り付けることができない形式です。", frm.sbrStatus.Text)
+    End Sub
+
+    <Fact>
+    Public Sub Copy()
+        ShowForm()
+        Convert(frm.rbtString, frm.txtString, "亜")
+        frm.cmdCopyJisData.PerformClick()
+        Assert.Equal("3021", Clipboard.GetText())
+
+        ClickBox(frm.chkString)
+        ClickBox(frm.chkUtf8Data)
+        Press(Keys.Control Or Keys.C)
+        Assert.Equal("亜" & vbCrLf & vbCrLf & "E4BA9C" & vbCrLf & vbCrLf, Clipboard.GetText())
+
+        ClickBox(frm.chkCopyAll)
+        For Each chk As CheckBox In {frm.chkString, frm.chkShiftjisData, frm.chkShiftjisVert, frm.chkJisData, frm.chkJisVert,
+                                     frm.chkEbcdicData, frm.chkEbcdicVert, frm.chkJefData, frm.chkJefVert, frm.chkUtf8Data, frm.chkUnicodeData}
+            Assert.True(chk.Checked, chk.Name)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub Clear()
+        ShowForm()
+        Convert(frm.rbtString, frm.txtString, "亜")
+        frm.cmdClear.PerformClick()
+        For Each txt As TextBox In {frm.txtString, frm.txtShiftJisData, frm.txtShiftJisVert, frm.txtJisData, frm.txtJisVert, frm.txtEbcdicData,
+                                    frm.txtEbcdicVert, frm.txtJefData, frm.txtJefVert, frm.txtUtf8Data, frm.txtUnicodeData}
+            Assert.Equal(String.Empty, txt.Text)
+        Next
+        Assert.Equal("[F1] バージョン情報/[Ctrl]+C コピー/[Ctrl]+P 画面印刷", frm.sbrStatus.Text)
+    End Sub
+
+    <Fact>
+    Public Sub TextNotices()
+        ShowForm()
+        Convert(frm.rbtString, frm.txtString, "か" & ChrW(&H3099) & "逢")
+        Assert.Equal("2", frm.sbrLength.Text)
+        Assert.Equal("結合文字を含む", frm.sbrSurrogate.Text)
+        Assert.Equal("▼JIS X 0213:2004で字形変更された文字があります。", frm.lblJIS2004.Text)
+
+        Convert(frm.rbtString, frm.txtString, "逢" & ChrW(&H4FF1))
+        Assert.Equal("▼JIS X 0213:2004で字形変更された文字があります。▼JIS X 0213:2004で追加された文字があります(変換できません)。", frm.lblJIS2004.Text)
+    End Sub
+
+    <Fact>
+    Public Sub VersionDialog()
+        Dim strShown As String = String.Empty
+        Dim tmr As New Timer With {.Interval = 100}
+        ShowForm()
+        AddHandler tmr.Tick, Sub()
+                                 For Each f As Form In Application.OpenForms
+                                     If TypeOf f Is frmAbout Then
+                                         tmr.Stop()
+                                         strShown = CType(f, frmAbout).lblProductName.Text & " " & CType(f, frmAbout).lblVersion.Text
+                                         CType(f, frmAbout).cmdOK.PerformClick()
+                                         Exit For
+                                     End If
+                                 Next
+                             End Sub
+        tmr.Start()
+        Press(Keys.F1)
+        tmr.Dispose()
+        Assert.Equal("CHGHEX Version " & GetType(frmCHGHEX).Assembly.GetName().Version.ToString, strShown)
+    End Sub
+
+    <Fact>
+    Public Sub ScreenPrint()
+        Dim strOut As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        Dim intBefore As Integer = If(Directory.Exists(strOut), Directory.GetFiles(strOut, "*.pdf").Length, 0)
+        ShowForm()
+        Press(Keys.Control Or Keys.P)
+        For i As Integer = 1 To 60
+            If Directory.Exists(strOut) AndAlso Directory.GetFiles(strOut, "*.pdf").Length > intBefore Then Exit For
+            Threading.Thread.Sleep(1000)
+        Next
+        Assert.Equal(intBefore + 1, Directory.GetFiles(strOut, "*.pdf").Length)
     End Sub
 End Class
