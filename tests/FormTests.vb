@@ -65,6 +65,7 @@ Public Class FormTests
         Assert.False(frm.chkJefData.Checked)
 
         frm.chkJefData.Checked = True
+        frm.chkShiftjisVert.Checked = True
         frm.chkChangeASCII.Checked = True
         frm.rbtJis.PerformClick()
         CloseForm()
@@ -78,6 +79,7 @@ Public Class FormTests
         Assert.Equal("\u", frm.txtEscape.Text)
         Assert.True(frm.chkString.Checked)
         Assert.True(frm.chkJefData.Checked)
+        Assert.True(frm.chkShiftjisVert.Checked)
         Assert.True(frm.chkChangeASCII.Checked)
     End Sub
 
@@ -165,9 +167,9 @@ Public Class FormTests
     <Fact>
     Public Sub Utf8Input()
         ShowForm()
-        Convert(frm.rbtUtf8, frm.txtUtf8Data, "e38182F09F9880")
-        Assert.Equal("あ" & ChrW(&HD83D) & ChrW(&HDE00), frm.txtString.Text)
-        Assert.Equal("82A0", frm.txtShiftJisData.Text)
+        Convert(frm.rbtUtf8, frm.txtUtf8Data, "e38182CE91F09F9880")
+        Assert.Equal("あΑ" & ChrW(&HD83D) & ChrW(&HDE00), frm.txtString.Text)
+        Assert.Equal("82A0839F", frm.txtShiftJisData.Text)
         Assert.Equal("サロゲートペアを含む", frm.sbrSurrogate.Text)
 
         Convert(frm.rbtUtf8, frm.txtUtf8Data, "8041")
