@@ -4,7 +4,4 @@ Public Class frmAbout
         lblProductName.Text = My.Application.Info.ProductName
         lblVersion.Text = "Version " & My.Application.Info.Version.ToString
     End Sub
-    Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
-        Me.Close()
-    End Sub
 End Class

@@ -110,9 +110,9 @@ int GetPrivateProfileStringA(const char *app, const char *key, const char *def,
 int WritePrivateProfileStringA(const char *app, const char *key, const char *value, const char *file)
 {
     char *text = read_file(file), *local_path;
-    const char *p, *name, *insert_at = NULL, *replace_from = NULL, *replace_to = NULL;
+    const char *p, *name, *insert_at = NULL, *eq = NULL, *line_end = NULL;
     size_t n;
-    int in_section = 0, found_section = 0;
+    int in_section = 0;
     struct line l;
     FILE *f;
 
@@ -120,11 +120,11 @@ int WritePrivateProfileStringA(const char *app, const char *key, const char *val
     for (p = text; next_line(p, &l); p = l.next) {
         if (is_section(&l, &name, &n)) {
             if (in_section) break;
-            in_section = found_section = same_name(name, n, app);
+            in_section = same_name(name, n, app);
             if (in_section) insert_at = l.next;
         } else if (in_section) {
-            if ((replace_from = key_value(&l, key))) {
-                replace_to = l.end;
+            if ((eq = key_value(&l, key))) {
+                line_end = l.end;
                 break;
             }
             if (l.end > l.start) insert_at = l.next;
@@ -135,11 +135,11 @@ int WritePrivateProfileStringA(const char *app, const char *key, const char *val
     f = fopen(local_path, "wb");
     free(local_path);
     if (!f) { free(text); return 0; }
-    if (replace_from) {
-        fwrite(text, 1, (size_t)(replace_from + 1 - text), f);
+    if (eq) {
+        fwrite(text, 1, (size_t)(eq + 1 - text), f);
         fputs(value, f);
-        fputs(replace_to, f);
-    } else if (found_section) {
+        fputs(line_end, f);
+    } else if (in_section) {
         fwrite(text, 1, (size_t)(insert_at - text), f);
         if (insert_at > text && insert_at[-1] != '\n') fputs("\r\n", f);
         fprintf(f, "%s=%s\r\n", key, value);
