@@ -108,7 +108,7 @@ Module basCHGHEX
 
         For intLoop1 = 1 To Len(strString)
             ' 漢字の場合
-            intJis = EBCDIC_DBCS_TABLE.IndexOf(Mid(strString, intLoop1, 1)) + 1
+            intJis = EBCDIC_DBCS_TABLE.IndexOf(Mid(strString, intLoop1, 1), StringComparison.Ordinal) + 1
             ' intJis is the 1-based position in the double-byte table, and 0 means not found.
             If intJis > 0 And intJis <= 11971 Then
                 ' Each row of the double-byte table holds 190 cells (trails 41 to FE), and lead 41
@@ -129,7 +129,7 @@ Module basCHGHEX
                 Else
                     ' A character missing from both tables adds nothing to the output and sets
                     ' blnError.
-                    intJis = EBCDIC_SBCS_TABLE(0).IndexOf(Mid(strString, intLoop1, 1))
+                    intJis = EBCDIC_SBCS_TABLE(0).IndexOf(Mid(strString, intLoop1, 1), StringComparison.Ordinal)
                     If intJis >= 0 Then
                         strTempEbcdic = Mid(EBCDIC_SBCS_TABLE(1), intJis + 1, 1) & Mid(EBCDIC_SBCS_TABLE(2), intJis + 1, 1)
                     Else
@@ -156,7 +156,7 @@ Module basCHGHEX
             Else
                 ' JEF codes come from JEF_DBCS_TABLE first. Only characters not found there fall
                 ' back to the single-byte EBCDIC table.
-                intJis = JEF_DBCS_TABLE(0).IndexOf(Mid(strString, intLoop1, 1)) + 1
+                intJis = JEF_DBCS_TABLE(0).IndexOf(Mid(strString, intLoop1, 1), StringComparison.Ordinal) + 1
                 ' 漢字の場合
                 If intJis > 0 Then
                     ' Rows 1 and 2 supply the first and second digit of each byte, interleaved.
@@ -165,7 +165,7 @@ Module basCHGHEX
                     If Mid(strString, intLoop1, 1) = Space(1) Then
                         strTempJef = "40"
                     Else
-                        intJis = EBCDIC_SBCS_TABLE(0).IndexOf(Mid(strString, intLoop1, 1))
+                        intJis = EBCDIC_SBCS_TABLE(0).IndexOf(Mid(strString, intLoop1, 1), StringComparison.Ordinal)
                         If intJis >= 0 Then
                             strTempJef = Mid(EBCDIC_SBCS_TABLE(1), intJis + 1, 1) & Mid(EBCDIC_SBCS_TABLE(2), intJis + 1, 1)
                         Else
@@ -284,7 +284,7 @@ Module basCHGHEX
                     If System.Text.Encoding.GetEncoding(932).GetByteCount(strTempShiftjis) = 2 Then
                         shiftjisToString = shiftjisToString & strTempShiftjis
                         intLoop1 = intLoop1 + 4
-                    ElseIf EBCDIC_SBCS_TABLE(3).IndexOf(strTempShiftjis) >= 0 Then
+                    ElseIf EBCDIC_SBCS_TABLE(3).IndexOf(strTempShiftjis, StringComparison.Ordinal) >= 0 Then
                         ' Otherwise the same character must appear in row 3 of the single-byte
                         ' table, and only two digits are consumed.
                         shiftjisToString = shiftjisToString & strTempShiftjis
@@ -878,7 +878,7 @@ Module basCHGHEX
             shiftjisToEbcdicSbcs = String.Empty
             Exit Function
         Else
-            intTemp1 = EBCDIC_SBCS_TABLE(0).IndexOf(strTempEbcd) + 1
+            intTemp1 = EBCDIC_SBCS_TABLE(0).IndexOf(strTempEbcd, StringComparison.Ordinal) + 1
             shiftjisToEbcdicSbcs = Mid(EBCDIC_SBCS_TABLE(1), intTemp1, 1) & Mid(EBCDIC_SBCS_TABLE(2), intTemp1, 1)
         End If
     End Function
@@ -900,7 +900,7 @@ Module basCHGHEX
             ebcdicSbcsToShiftjis = String.Empty
             Exit Function
         Else
-            intTemp1 = EBCDIC_SBCS_TABLE(3).IndexOf(strTempEbcd) + 1
+            intTemp1 = EBCDIC_SBCS_TABLE(3).IndexOf(strTempEbcd, StringComparison.Ordinal) + 1
             ebcdicSbcsToShiftjis = Mid(EBCDIC_SBCS_TABLE(4), intTemp1, 1) & Mid(EBCDIC_SBCS_TABLE(5), intTemp1, 1)
         End If
     End Function

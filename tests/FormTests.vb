@@ -109,9 +109,16 @@ Public Class FormTests
         frm.cmdEnter.PerformClick()
         Assert.Equal("A\u3042", frm.txtUnicodeData.Text)
 
-        ' 丂 is not in Shift JIS.
+        ' Table lookups find the exact character (ン, ー and 々 are missed by culture-sensitive search under Mono).
+        Convert(frm.rbtString, frm.txtString, "コンピューター々")
+        Assert.Equal("438A43BD43D64354435843914358445D", frm.txtEbcdicData.Text)
+        Assert.Equal("A5B3A5F3A5D4A5E5A1BCA5BFA1BCA1B9", frm.txtJefData.Text)
+
+        ' 丂 is in no table.
         Convert(frm.rbtString, frm.txtString, "丂A")
         Assert.Equal("41", frm.txtShiftJisData.Text)
+        Assert.Equal("C1", frm.txtEbcdicData.Text)
+        Assert.Equal("C1", frm.txtJefData.Text)
         Assert.Equal("変換できない文字が入力されました。", frm.sbrStatus.Text)
     End Sub
 
