@@ -271,6 +271,8 @@ Public Class frmCHGHEX
         ' placement is kept. A position saved left of or above the primary screen is therefore
         ' ignored as well.
         If intTop > 0 And intLeft > 0 Then
+            ' Mono applies CenterScreen after Load, over the position set here; Windows keeps it.
+            Me.StartPosition = FormStartPosition.Manual
             Me.Top = intTop
             Me.Left = intLeft
 

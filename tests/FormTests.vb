@@ -58,7 +58,8 @@ Public Class FormTests
 
     <Fact>
     Public Sub StartRestoresAndSavesSettings()
-        ShowForm("[CHGHEX]" & vbCrLf & "InputCode=2" & vbCrLf & "Escape=\u" & vbCrLf & "CopyString=1" & vbCrLf)
+        ShowForm("[CHGHEX]" & vbCrLf & "InputCode=2" & vbCrLf & "Escape=\u" & vbCrLf & "CopyString=1" & vbCrLf & "Top=300" & vbCrLf & "Left=120" & vbCrLf)
+        Assert.Equal(New Drawing.Point(120, 300), frm.Location)
         Assert.True(frm.rbtShiftJis.Checked)
         Assert.Equal("\u", frm.txtEscape.Text)
         Assert.True(frm.chkString.Checked)
@@ -73,6 +74,8 @@ Public Class FormTests
         Dim strIni As String = File.ReadAllText(IniPath)
         Assert.Contains("CopyString=1", strIni)
         Assert.Contains("Escape=\u", strIni)
+        Assert.Contains("Top=300", strIni)
+        Assert.Contains("Left=120", strIni)
 
         ShowForm()
         Assert.True(frm.rbtJis.Checked)
@@ -81,6 +84,11 @@ Public Class FormTests
         Assert.True(frm.chkJefData.Checked)
         Assert.True(frm.chkShiftjisVert.Checked)
         Assert.True(frm.chkChangeASCII.Checked)
+        CloseForm()
+
+        ' An unusable position keeps the window centred.
+        ShowForm("[CHGHEX]" & vbCrLf & "Top=abc" & vbCrLf & "Left=120" & vbCrLf)
+        Assert.Equal((Screen.PrimaryScreen.WorkingArea.Width - frm.Width) \ 2, frm.Left)
     End Sub
 
     <Fact>
