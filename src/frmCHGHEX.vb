@@ -220,9 +220,10 @@ Public Class frmCHGHEX
     End Sub
 
     ''' <summary>
-    ''' KeyPreview is on, so these keys reach the form before the focused box. e.Handled is not set,
-    ''' so the focused control still gets the key. Enter and Esc are handled through AcceptButton
-    ''' and CancelButton instead.
+    ''' KeyPreview is on, so these keys reach the form before the focused box. Ctrl+C sets e.Handled,
+    ''' because Mono's focused TextBox would otherwise copy its selection, even an empty one, over the
+    ''' copied fields; the focused control still gets the other keys. Enter and Esc are handled
+    ''' through AcceptButton and CancelButton instead.
     ''' </summary>
     Private Sub frmCHGHEX_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         Dim frm As Form
@@ -237,6 +238,7 @@ Public Class frmCHGHEX
                 If e.Control = True Then
                     'Ctrl+Cでコピー
                     copyProcess()
+                    e.Handled = True
                 End If
             Case Keys.F1
                 frm = New frmAbout

@@ -56,6 +56,19 @@ Public Class FormTests
         GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {New KeyEventArgs(keyData)})
     End Sub
 
+    ''' <summary>Real X key and mouse events (xdotool) sent while the form goes on processing messages.</summary>
+    Private Shared Sub Xdotool(ByVal strArgs As String)
+        Using prc As Process = Process.Start(New ProcessStartInfo("xdotool", strArgs) With {.UseShellExecute = False})
+            Do Until prc.HasExited
+                Application.DoEvents()
+            Loop
+        End Using
+        Dim sw As Stopwatch = Stopwatch.StartNew()
+        Do While sw.ElapsedMilliseconds < 300
+            Application.DoEvents()
+        Loop
+    End Sub
+
     <Fact>
     Public Sub StartRestoresAndSavesSettings()
         ShowForm("[CHGHEX]" & vbCrLf & "InputCode=2" & vbCrLf & "Escape=\u" & vbCrLf & "CopyString=1" & vbCrLf & "Top=300" & vbCrLf & "Left=120" & vbCrLf)
@@ -253,7 +266,8 @@ Public Class FormTests
 
         ClickBox(frm.chkString)
         ClickBox(frm.chkUtf8Data)
-        Press(Keys.Control Or Keys.C)
+        ' Ctrl+C as a user presses it, with the focus in the input field.
+        Xdotool("search --name ^CHGHEX$ windowfocus --sync key ctrl+c")
         Assert.Equal("亜" & vbCrLf & vbCrLf & "E4BA9C" & vbCrLf & vbCrLf, Clipboard.GetText())
 
         ClickBox(frm.chkCopyAll)
