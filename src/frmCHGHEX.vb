@@ -94,6 +94,14 @@ Public Class frmCHGHEX
         HideCaret(txtJefVert.Handle)
         StatusStrip1.Focus()
     End Sub
+    ' Mono focuses a clicked TextBox again after its Enter handler moved the focus away; by
+    ' MouseUp it can be moved for good, as on Windows. After a double-click setFocus has already
+    ' moved it to the input field.
+    Private Sub txtInactive_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles _
+        txtString.MouseUp, txtShiftJisData.MouseUp, txtJisData.MouseUp, txtEbcdicData.MouseUp, txtJefData.MouseUp, txtUtf8Data.MouseUp,
+        txtUnicodeData.MouseUp, txtEscape.MouseUp, txtShiftJisVert.MouseUp, txtJisVert.MouseUp, txtEbcdicVert.MouseUp, txtJefVert.MouseUp
+        If CType(sender, TextBox).TabStop = False And CType(sender, TextBox).Focused Then StatusStrip1.Focus()
+    End Sub
 
     '=================
     '入力コードの選択

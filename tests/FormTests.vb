@@ -278,6 +278,19 @@ Public Class FormTests
     End Sub
 
     <Fact>
+    Public Sub OnlyTheInputFieldTakesTyping()
+        ShowForm()
+        Convert(frm.rbtString, frm.txtString, "亜")
+        For Each txt As TextBox In {frm.txtJisData, frm.txtString}
+            ' A click into the field, then keys typed.
+            Dim pt As Drawing.Point = frm.PointToClient(txt.PointToScreen(New Drawing.Point(txt.Width - 6, txt.Height \ 2)))
+            Xdotool(String.Format("search --name ^CHGHEX$ windowfocus --sync mousemove --window %1 {0} {1} click 1 type 99", pt.X, pt.Y))
+        Next
+        Assert.Equal("3021", frm.txtJisData.Text)
+        Assert.EndsWith("99", frm.txtString.Text)
+    End Sub
+
+    <Fact>
     Public Sub Clear()
         ShowForm()
         Convert(frm.rbtString, frm.txtString, "亜")
