@@ -63,10 +63,7 @@ Public Class FormTests
                 Application.DoEvents()
             Loop
         End Using
-        Dim sw As Stopwatch = Stopwatch.StartNew()
-        Do While sw.ElapsedMilliseconds < 300
-            Application.DoEvents()
-        Loop
+        Application.DoEvents()
     End Sub
 
     <Fact>
