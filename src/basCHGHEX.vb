@@ -31,16 +31,22 @@ Module basCHGHEX
         Dim bytBytesShiftjis() As Byte
         Dim strShiftjis As String = String.Empty, strTempShiftjis As String = String.Empty
         Dim intLoop1 As Integer = 0
+        Dim bytNoQuestion() As Byte, intNoQuestion As Integer = 0
 
-        ' Code page 932 writes 3F for a character it cannot map, so every 3F byte is dropped and
-        ' flagged.
+        ' Code page 932 writes 3F for a character it cannot map, as for a literal ?. A 3F byte that
+        ' the same text without its ? also holds at this point is such a character, so it is dropped
+        ' and flagged.
         bytBytesShiftjis = System.Text.Encoding.GetEncoding(932).GetBytes(strString)
+        bytNoQuestion = System.Text.Encoding.GetEncoding(932).GetBytes(strString.Replace("?", String.Empty))
         For intLoop1 = 0 To UBound(bytBytesShiftjis)
-            If Hex(bytBytesShiftjis(intLoop1)) = "3F" Then
+            If Hex(bytBytesShiftjis(intLoop1)) = "3F" AndAlso intNoQuestion <= UBound(bytNoQuestion) AndAlso bytNoQuestion(intNoQuestion) = &H3F Then
+                intNoQuestion = intNoQuestion + 1
                 strShiftjis = strShiftjis & String.Empty
                 blnError = True
             Else
-                strTempShiftjis = Hex(bytBytesShiftjis(intLoop1))
+                If Hex(bytBytesShiftjis(intLoop1)) <> "3F" Then intNoQuestion = intNoQuestion + 1
+                ' A byte below 10 hex keeps its leading zero.
+                strTempShiftjis = Right("0" & Hex(bytBytesShiftjis(intLoop1)), 2)
                 strShiftjis = strShiftjis & strTempShiftjis
             End If
         Next intLoop1
@@ -58,13 +64,13 @@ Module basCHGHEX
             bytBytesJis = System.Text.Encoding.GetEncoding(50220).GetBytes(Mid(strString, intLoop1, 1))
 
             For intLoop2 = 0 To UBound(bytBytesJis)
-                ' Only a lone 3F byte counts as unmappable. A 3F inside a two-byte JIS code is
-                ' kept.
-                If intLoop2 = 0 And UBound(bytBytesJis) = 0 And Hex(bytBytesJis(intLoop2)) = "3F" Then
+                ' Only a lone 3F byte from a character other than ? counts as unmappable. A 3F
+                ' inside a two-byte JIS code is kept.
+                If intLoop2 = 0 And UBound(bytBytesJis) = 0 And Hex(bytBytesJis(intLoop2)) = "3F" And Mid(strString, intLoop1, 1) <> "?" Then
                     strJis = strJis & String.Empty
                     blnError = True
                 Else
-                    strTempJis = Hex(bytBytesJis(intLoop2))
+                    strTempJis = Right("0" & Hex(bytBytesJis(intLoop2)), 2)
                     strJis = strJis & strTempJis
                 End If
             Next intLoop2
@@ -255,7 +261,7 @@ Module basCHGHEX
 
         bytBytesUtf8 = System.Text.Encoding.UTF8.GetBytes(strString)
         For intLoop1 = 0 To UBound(bytBytesUtf8)
-            strTempUtf8 = Hex(bytBytesUtf8(intLoop1))
+            strTempUtf8 = Right("0" & Hex(bytBytesUtf8(intLoop1)), 2)
             strUtf8 = strUtf8 & strTempUtf8
         Next intLoop1
         stringToUtf8 = strUtf8
@@ -529,9 +535,8 @@ Module basCHGHEX
             ElseIf intLoop1 + 3 <= Len(strJef) Then
                 Try
                     intTemp1 = System.Convert.ToInt32(Mid(strJef, intLoop1 + 1, 4), 16)
-                    ' The four digits as one value must lie in A1A1..FEFE to be treated as a
-                    ' double-byte code.
-                    If intTemp1 >= 41377 And intTemp1 <= 65278 Then
+                    ' Both bytes must lie in A1..FE to be treated as a double-byte code.
+                    If intTemp1 \ 256 >= 161 And intTemp1 \ 256 <= 254 And intTemp1 Mod 256 >= 161 And intTemp1 Mod 256 <= 254 Then
                         ' This removes the 80 hex offset and then applies the JIS to Shift JIS
                         ' rule. For example, B0A1 gives row 48 and cell 33. The row is even, so
                         ' the cell becomes 33 + 125 = 158, past 7E, so 159 (9F). The lead is (48 -
@@ -547,7 +552,7 @@ Module basCHGHEX
                             intTemp3 = intTemp3 + 1
                         End If
                         intTemp2 = (intTemp2 - 33) \ 2 + 129
-                        If intTemp2 >= 158 Then intTemp2 = intTemp2 + 64
+                        If intTemp2 >= 160 Then intTemp2 = intTemp2 + 64
                         strTemp2 = strTemp2 & Hex(intTemp2) & Hex(intTemp3)
                         intLoop1 = intLoop1 + 4
                     Else
@@ -818,8 +823,7 @@ Module basCHGHEX
         utf8ToUnicode = strTempUnicode
     End Function
     ''' <summary>
-    ''' This accepts four to six hex digits. Five or six digits are taken as a code point above FFFF
-    ''' and written as a surrogate pair.
+    ''' This accepts four to six hex digits. A value above FFFF is written as a surrogate pair.
     ''' </summary>
     Public Function unicodeHexToString(ByVal strUnicodeHex As String) As String
         Dim strUnicodeHexFix As String = Trim(StrConv(strUnicodeHex, VbStrConv.Uppercase))
@@ -847,7 +851,7 @@ Module basCHGHEX
                 Exit Function
             End If
         Next
-        If Len(strUnicodeHexFix) > 4 Then
+        If Len(strUnicodeHexFix) > 4 AndAlso System.Convert.ToInt32(strUnicodeHexFix, 16) > 65535 Then
             ' A surrogate pair is built by subtracting 10000 hex, then high = D800 + value \ 1024
             ' and low = DC00 + value mod 1024. For example, 1F600 gives F600 (62976), so the high
             ' half is D83D (D800 + 61) and the low half is DE00 (DC00 + 512).

@@ -155,6 +155,12 @@ Public Class frmCHGHEX
     Private Sub chkEbcdicData_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkEbcdicData.Click
         chkCopyAllCheck()
     End Sub
+    Private Sub chkEbcdicVert_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkEbcdicVert.Click
+        chkCopyAllCheck()
+    End Sub
+    Private Sub chkJefData_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkJefData.Click
+        chkCopyAllCheck()
+    End Sub
     Private Sub chkJefVert_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkJefVert.Click
         chkCopyAllCheck()
     End Sub
@@ -176,6 +182,8 @@ Public Class frmCHGHEX
            chkJisVert.Checked = True And
            chkEbcdicData.Checked = True And
            chkEbcdicVert.Checked = True And
+           chkJefData.Checked = True And
+           chkJefVert.Checked = True And
            chkUtf8Data.Checked = True And
            chkUnicodeData.Checked = True Then
 

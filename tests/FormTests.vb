@@ -138,6 +138,12 @@ Public Class FormTests
         Assert.Equal("C1", frm.txtEbcdicData.Text)
         Assert.Equal("C1", frm.txtJefData.Text)
         Assert.Equal("変換できない文字が入力されました。", frm.sbrStatus.Text)
+
+        ' A tab keeps its leading zero, and a literal ? keeps its 3F.
+        Convert(frm.rbtString, frm.txtString, "?丂" & vbTab & "A?")
+        Assert.Equal("3F09413F", frm.txtShiftJisData.Text)
+        Assert.Equal("3F09413F", frm.txtJisData.Text)
+        Assert.Equal("3FE4B88209413F", frm.txtUtf8Data.Text)
     End Sub
 
     <Fact>
@@ -187,6 +193,10 @@ Public Class FormTests
         Assert.Equal("亜A", frm.txtString.Text)
         Assert.Equal("4867C1", frm.txtEbcdicData.Text)
         Assert.StartsWith("[JEF] ", frm.sbrStatus.Text)
+
+        ' Shift JIS leads 9E and 9F come before the gap at A0; a letter and a lowercase letter stay two bytes.
+        Assert.Equal("9E409FFC", jefToShiftjis("DBA1DEFE"))
+        Assert.Equal("4161", jefToShiftjis(stringToJef("Aa")))
     End Sub
 
     <Fact>
