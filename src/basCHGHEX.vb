@@ -334,7 +334,7 @@ Module basCHGHEX
                     ' parity bit. For example, 30 21 gives 0F, bits 00001111, parity 1 and pair 7.
                     ' The lead is 7 + 129 = 88 and the trail is 21 + 126 = 9F, so the result is
                     ' 889F.
-                    strHex1 = Hex(CLng("&H" & strHex1) - 33).ToString
+                    strHex1 = Hex(CLng("&H" & strHex1) - 33)
                     ' The bit text is read as a decimal number only so it can be padded with
                     ' leading zeros to eight digits.
                     strBits = CDbl(System.Convert.ToString(System.Convert.ToInt32(strHex1, 16), 2)).ToString("00000000")
@@ -344,20 +344,20 @@ Module basCHGHEX
                         ' Pairs 0 to 30 map to leads 81..9F. Later pairs map from E0 upward, which
                         ' skips A0..DF.
                         Case 0 To 30
-                            strHex1 = Hex(CLng("&H" & strHex1) + 129).ToString
+                            strHex1 = Hex(CLng("&H" & strHex1) + 129)
                         Case Else
-                            strHex1 = Hex(CLng("&H" & strHex1) + 193).ToString
+                            strHex1 = Hex(CLng("&H" & strHex1) + 193)
                     End Select
                     ' Parity 0 (an odd JIS lead) puts the trail from 40 upward and steps over 7F.
                     ' Parity 1 puts it from 9F upward.
                     If strTempJis1 = "0" Then
-                        strHex2 = Hex(CLng("&H" & strHex2) + 31).ToString
+                        strHex2 = Hex(CLng("&H" & strHex2) + 31)
                         Select Case CLng("&H" & strHex2)
                             Case Is < 64, Is > 126
-                                strHex2 = Hex(CLng("&H" & strHex2) + 1).ToString
+                                strHex2 = Hex(CLng("&H" & strHex2) + 1)
                         End Select
                     Else
-                        strHex2 = Hex(CLng("&H" & strHex2) + 126).ToString
+                        strHex2 = Hex(CLng("&H" & strHex2) + 126)
                     End If
                     Try
                         ' The character is built only as a test. If Chr rejects the code, the two
@@ -541,8 +541,8 @@ Module basCHGHEX
                         ' rule. For example, B0A1 gives row 48 and cell 33. The row is even, so
                         ' the cell becomes 33 + 125 = 158, past 7E, so 159 (9F). The lead is (48 -
                         ' 33) \ 2 + 129 = 136 (88), giving 889F.
-                        intTemp2 = CInt(System.Convert.ToInt32(Mid(strJef, intLoop1 + 1, 2), 16) - 128)
-                        intTemp3 = CInt(System.Convert.ToInt32(Mid(strJef, intLoop1 + 3, 2), 16) - 128)
+                        intTemp2 = System.Convert.ToInt32(Mid(strJef, intLoop1 + 1, 2), 16) - 128
+                        intTemp3 = System.Convert.ToInt32(Mid(strJef, intLoop1 + 3, 2), 16) - 128
                         If intTemp2 Mod 2 = 1 Then
                             intTemp3 = intTemp3 + 31
                         Else
