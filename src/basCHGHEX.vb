@@ -841,12 +841,12 @@ Module basCHGHEX
             End If
         End If
         ' Only the last five digits are checked here, because the first of six was checked above.
-        Dim tempString As String = Trim(Right(Space(5) & strUnicodeHexFix, 5))
-        Dim substring As String
-        Dim intTemp As Integer, lTemp As Integer
-        For length As Integer = 1 To Len(tempString)
-            substring = Mid(tempString, length, 1)
-            If Not ((substring >= "0" And substring <= "9") Or (substring >= "A" And substring <= "F")) Then
+        Dim strLastFive As String = Trim(Right(Space(5) & strUnicodeHexFix, 5))
+        Dim strOne As String
+        Dim intTemp As Integer, intLow As Integer
+        For intLoop1 As Integer = 1 To Len(strLastFive)
+            strOne = Mid(strLastFive, intLoop1, 1)
+            If Not ((strOne >= "0" And strOne <= "9") Or (strOne >= "A" And strOne <= "F")) Then
                 blnError = True
                 Exit Function
             End If
@@ -856,9 +856,9 @@ Module basCHGHEX
             ' and low = DC00 + value mod 1024. For example, 1F600 gives F600 (62976), so the high
             ' half is D83D (D800 + 61) and the low half is DE00 (DC00 + 512).
             intTemp = System.Convert.ToInt32(strUnicodeHexFix, 16) - 65536
-            Dim uTemp As Integer = 55296 + intTemp \ 1024
-            lTemp = 56320 + intTemp Mod 1024
-            unicodeHexToString = ChrW(uTemp) & ChrW(lTemp)
+            Dim intHigh As Integer = 55296 + intTemp \ 1024
+            intLow = 56320 + intTemp Mod 1024
+            unicodeHexToString = ChrW(intHigh) & ChrW(intLow)
             Exit Function
         End If
         unicodeHexToString = ChrW(System.Convert.ToInt32(strUnicodeHexFix, 16))
